@@ -1,0 +1,37 @@
+using System;
+
+namespace RemoteObject
+{
+	[Serializable]
+	public class RemoteObject : MarshalByRefObject, EventHelper.IRemoteObject
+	{
+	
+		private EventHelper.EventHelper.MyHandler Handlers;
+	
+		public RemoteObject () : base()
+		{
+		}
+	
+	
+		public void RegisterHandler(EventHelper.EventHelper.MyHandler _Handler)
+	{
+		// Combine accepts a null field, so the first registration simply stores the handler.
+		Handlers = (EventHelper.EventHelper.MyHandler) System.Delegate.Combine (Handlers, _Handler);
+		}
+	
+		public void RaiseAlert ()
+		{
+			if (this.Handlers == null)
+				return;
+			// Each handler is invoked separately so an exception from one does not prevent the
+			// later handlers in the invocation list from being called.
+			foreach (EventHelper.EventHelper.MyHandler individualHandler in this.Handlers.GetInvocationList()) {
+				try {
+					individualHandler.Invoke ();
+				} catch (Exception ex) {
+				}
+			}
+		}
+	}
+	
+}
