@@ -1,4 +1,6 @@
 using System;
+using System.Runtime.Remoting;
+using System.Threading;
 
 namespace RemoteObject
 {
@@ -10,6 +12,13 @@ namespace RemoteObject
 	
 		public RemoteObject () : base()
 		{
+		}
+
+		// Serves this class as the configuration file names it, until the process is stopped.
+		public static void Main ()
+		{
+			RemotingConfiguration.Configure (AppDomain.CurrentDomain.SetupInformation.ConfigurationFile);
+			Thread.Sleep (Timeout.Infinite);
 		}
 	
 	
