@@ -26,14 +26,13 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Runs only for the object held in the Helper field; an EventHelper kept in a local variable
-    ''' is not hooked up.
+    ''' Runs for the EventHelper that Form1_Load keeps in the Helper field.
     ''' </summary>
     Private Sub Helper_MyEvent() Handles Helper.MyEvent
         MsgBox("Helper Event Raised")
     End Sub
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim _helper As New EventHelper.EventHelper()
+        Helper = New EventHelper.EventHelper()
     End Sub
 End Class
