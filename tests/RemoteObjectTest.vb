@@ -5,4 +5,9 @@ Public Class RemoteObjectTest
     Public Sub RaiseAlertWithNoHandlerReturnsQuietly()
         Call New RemoteObject.RemoteObject().RaiseAlert()
     End Sub
+
+    <Fact>
+    Public Sub LeaseIsUnlimited()
+        Assert.Null(New RemoteObject.RemoteObject().InitializeLifetimeService())
+    End Sub
 End Class

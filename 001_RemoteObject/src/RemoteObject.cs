@@ -14,6 +14,12 @@ namespace RemoteObject
 		{
 		}
 
+		// Returning null gives an infinite lease, so the registered handlers stay while the server runs.
+		public override object InitializeLifetimeService ()
+		{
+			return null;
+		}
+
 		// Serves this class as the configuration file names it, until the process is stopped.
 		public static void Main ()
 		{
