@@ -44,6 +44,9 @@ namespace RemoteObject
 				try {
 					individualHandler.Invoke ();
 				} catch (Exception ex) {
+					// A handler that fails, such as one whose client has gone away, is reported and dropped.
+					Console.Error.WriteLine (ex.Message);
+					Handlers = (EventHelper.EventHelper.MyHandler) System.Delegate.Remove (Handlers, individualHandler);
 				}
 			}
 		}
