@@ -4,17 +4,15 @@ Imports System.Configuration
 
 Public Class Factory
     Public Shared Function Create() As IRemoteObject
-        Dim IHelper As IRemoteObject
-
-        Dim delfwd As String = ConfigurationSettings.AppSettings("HELPER")
+        Dim helperUri As String = ConfigurationSettings.AppSettings("HELPER")
         Dim servername As String = ConfigurationSettings.AppSettings("SERVERNAME")
         Dim appname As String
-        Dim strs() As String
+        Dim uriParts() As String
 
         Dim uri As String
         ' This runs outside the Try, so a missing HELPER setting fails here without being
         ' wrapped.
-        strs = delfwd.Split(CType("$", Char))
+        uriParts = helperUri.Split("$"c)
 
         Try
             appname = ConfigurationSettings.AppSettings("APPNAME")
@@ -27,11 +25,10 @@ Public Class Factory
 
             End If
 
-            uri = strs(0) & servername & strs(1)
+            uri = uriParts(0) & servername & uriParts(1)
 
             ' Get our hold on remoted object
-            IHelper = CType(Activator.GetObject(GetType(IRemoteObject), uri), IRemoteObject)
-            Return IHelper
+            Return CType(Activator.GetObject(GetType(IRemoteObject), uri), IRemoteObject)
 
         Catch e As Exception
             ' Callers get only an ApplicationException carrying the original exception's text.
@@ -64,9 +61,7 @@ Public Class EventHelper
 
 
    Public Sub New()
-     Dim helper As IRemoteObject
-     helper = Factory.Create()
-     helper.RegisterHandler(AddressOf SendAlert)
+     Factory.Create().RegisterHandler(AddressOf SendAlert)
 
    End Sub
 

@@ -20,9 +20,7 @@ Public Class Form1
     Private WithEvents Helper As EventHelper.EventHelper
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim _RemoteObject As IRemoteObject
-        _RemoteObject = Factory.Create()
-        _RemoteObject.RaiseAlert()
+        Factory.Create().RaiseAlert()
     End Sub
 
     ''' <summary>
